@@ -185,6 +185,6 @@ Public Class SMS_Pending
     End Sub
 
     Private Sub BackgroundWorker_DoWork(sender As System.Object, e As System.ComponentModel.DoWorkEventArgs) Handles BackgroundWorker.DoWork
-        Fungsi.SMS()
+        Sending_SMS()
     End Sub
 End Class

@@ -144,10 +144,12 @@ Public Class Server
         CEK_Server()
     End Sub
 
-    Private Sub cmbAuthentication_TextChanged(sender As Object, e As EventArgs) Handles cmbAuthentication.TextChanged
+    Private Sub cmbAuthentication_TextChanged(sender As Object, e As EventArgs) Handles cmbAuthentication.TextChanged, cmbAuthentication.SelectedIndexChanged
         If cmbAuthentication.Text = "SQL Server Authentication" Then
+            txtUserID.Enabled = True
             txtPassword.Enabled = True
         Else
+            txtUserID.Enabled = False
             txtPassword.Enabled = False
         End If
     End Sub
