@@ -26,6 +26,8 @@ Module Fungsi
                 .RtsEnable = True
                 .ReadTimeout = 10000
                 .Open()
+                ' Replies left unread by an earlier user of the port are not this message's.
+                .DiscardInBuffer()
                 Perintah(SP, "AT" & vbCrLf, "OK")
                 Perintah(SP, "AT+CMGF=1" & vbCrLf, "OK")
                 Perintah(SP, "AT+CSCA=""" & My.Settings.SMS_Center & """" & vbCrLf, "OK")
