@@ -12,4 +12,62 @@ Public Class ServerTests
         Assert.False(F.txtUserID.Enabled OrElse F.txtPassword.Enabled)
         F.Dispose()
     End Sub
+
+    <Fact>
+    Sub TestKoneksiReportsSuccessOnlyWithTheRightLogin()
+        Prepare()
+        Dim F As New Server
+        F.Show()
+        Assert.Equal({"Koneksi Sukses"}, Jawab(Sub() F.btnTest.PerformClick()))
+        F.txtPassword.Text = "salah"
+        Assert.StartsWith("Koneksi Gagal" & vbCrLf & "Login failed", Jawab(Sub() F.btnTest.PerformClick()).Single())
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Sub ManualConnectionStringOverridesTheOtherFields()
+        Prepare()
+        Dim F As New Server
+        F.Show()
+        F.txtConnString.Text = "data source=127.0.0.1,14330;initial catalog=cynotia;user id=sa;password=salah"
+        Assert.StartsWith("Koneksi Gagal", Jawab(Sub() F.btnTest.PerformClick()).Single())
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Sub DatabaseListComesFromTheServer()
+        Prepare()
+        Dim F As New Server
+        F.Show()
+        F.cboDBName.DroppedDown = True
+        Assert.Equal({"cynotia"}, F.cboDBName.Items.Cast(Of String)())
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Sub ServerListReportsWhatTheScanSays()
+        Dim F As New Server
+        F.Show()
+        Dim Messages As List(Of String) = Jawab(Sub() F.GET_Server())
+        Assert.Equal(2, Messages.Count)
+        Assert.StartsWith("Please Wait", Messages(0))
+        F.Dispose()
+    End Sub
+
+    <Fact>
+    Sub SaveStoresTheFieldsAndCloseClosesTheDialog()
+        Prepare()
+        Dim F As New Server
+        F.Status = "Setting"
+        F.Show()
+        F.cmbServer.Text = "127.0.0.1,14331"
+        F.cboDBName.Text = "lain"
+        Assert.Equal({"Pengaturan Tersimpan"}, Jawab(Sub() F.btnSave.PerformClick()))
+        My.Settings.Reload()
+        Assert.Equal("127.0.0.1,14331", My.Settings.Server)
+        Assert.Equal("lain", My.Settings.DBName)
+        Assert.Equal("SQL Server Authentication", My.Settings.Authentication)
+        F.btnClose.PerformClick()
+        Assert.True(F.IsDisposed)
+    End Sub
 End Class
