@@ -56,6 +56,22 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Sub AFailingCountOpensServerSetting()
+        Prepare()
+        Sql("ALTER TABLE SMS RENAME COLUMN Phone TO Nomor")
+        Try
+            Dim F As SMS_Pending = Nothing
+            Assert.Contains("no such column: Phone", Jawab(Sub() F = Start()).Single())
+            Assert.True(Server.Visible)
+            Assert.False(F.Timer.Enabled)
+            Server.Dispose()
+            F.Dispose()
+        Finally
+            Sql("ALTER TABLE SMS RENAME COLUMN Nomor TO Phone")
+        End Try
+    End Sub
+
+    <Fact>
     Sub ClosingAskedAndAnsweredNoKeepsTheWindowOpen()
         Prepare()
         Dim F As SMS_Pending = Start()
