@@ -54,7 +54,8 @@ Module SqlServer
                 End Select
                 Send(Stream, CType(Reply.BaseStream, MemoryStream).ToArray())
             Loop
-        Catch ex As IOException
+        Catch ex As Exception
+            If Not TypeOf ex Is IOException Then Console.Error.WriteLine(ex)
         Finally
             If Db IsNot Nothing Then Db.Close()
             Client.Close()
