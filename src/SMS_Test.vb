@@ -14,15 +14,18 @@ Public Class SMS_Test
         Dim indata As String = ""
         ' Reads just the bytes buffered when the event fired; any bytes arriving later raise
         ' another event.
-        Dim X As Integer = SP.BytesToRead
-        For I = 1 To X
-            indata = indata & Chr(SP.ReadChar)
-        Next
+        Try
+            Dim X As Integer = SP.BytesToRead
+            For I = 1 To X
+                indata = indata & Chr(SP.ReadChar)
+            Next
+        Catch ex As InvalidOperationException
+            ' A click handler closed the port before this reply was read.
+        End Try
         Call Test(indata)
     End Sub
     ''' <summary>
-    ''' rcvdata is only ever appended to, so each reply shown includes all port traffic since the
-    ''' form opened.
+    ''' rcvdata collects the port traffic since the last click handler opened the port.
     ''' </summary>
     Sub Test(ByVal indata As String)
         rcvdata = rcvdata & indata
@@ -49,6 +52,7 @@ Public Class SMS_Test
                 If .IsOpen Then
                     .Close()
                 End If
+                rcvdata = ""
                 .Open()
                 .Write("AT" & vbCrLf)
                 Thread.Sleep(1000)
@@ -75,6 +79,7 @@ Public Class SMS_Test
             RTB.AppendText(rcvdata.ToString)
 
         Catch ex As Exception
+            SP.Close()
             ' The branch is chosen from the message text: access denied means another program
             ' holds the port, and "does not exist" means there is no port with that name.
             If ex.Message.ToString.Contains("denied") Then
@@ -104,6 +109,7 @@ Public Class SMS_Test
                 If .IsOpen Then
                     .Close()
                 End If
+                rcvdata = ""
                 .Open()
                 .Write("AT" & vbCrLf)
                 Thread.Sleep(500)
@@ -123,7 +129,7 @@ Public Class SMS_Test
                                                     .Replace("+CUSD=1," & txtUSSD.Text & "15", "") _
                                                     .Replace(vbCrLf, "") _
                                                     .Replace("+CMGF=1+CUSD: 1,", "") _
-                                                    .Replace(",15", "") _
+                                                    .Replace(""",15", """") _
                                                     .Replace("""", "")
 
                 ' str has the echoed commands, OK, line breaks and the +CUSD wrapper removed, so
@@ -138,8 +144,10 @@ Public Class SMS_Test
                 My.Settings.Save()
             End With
         Catch ex As Exception
+            SP.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
+        Cursor = Cursors.Default
 
     End Sub
 
@@ -159,6 +167,7 @@ Public Class SMS_Test
                 If .IsOpen Then
                     .Close()
                 End If
+                rcvdata = ""
                 .Open()
                 .Write("AT" & vbCrLf)
                 .Write("AT+CSQ" & vbCrLf)
@@ -171,6 +180,7 @@ Public Class SMS_Test
                 .Close()
             End With
         Catch ex As Exception
+            SP.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
         Cursor = Cursors.Default
@@ -189,6 +199,7 @@ Public Class SMS_Test
                 If .IsOpen Then
                     .Close()
                 End If
+                rcvdata = ""
                 .Open()
                 ' Handshake, DTR and RTS are not set here, so the values from the designer or an
                 ' earlier click stay in effect.
@@ -200,8 +211,10 @@ Public Class SMS_Test
                 Cursor = Cursors.Default
             End With
         Catch ex As Exception
+            SP.Close()
             MsgBox(ex.Message, MsgBoxStyle.Critical)
         End Try
+        Cursor = Cursors.Default
     End Sub
 
     Private Sub SMS_Test_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load

@@ -9,6 +9,10 @@ Public Class SMSTestTests
         F.txtMessage.Text = "Tes kirim"
         Jawab(Sub() F.btnSend.PerformClick())
         Assert.Equal({"0819999" & vbTab & "Tes kirim"}, Modem("outbox"))
+        ' The port hands on that send's prompt; a send the modem refuses is still a failure.
+        F.Test(vbCrLf & "> ")
+        F.txtNumber.Text = "0819-999"
+        Assert.Equal({"Gagal"}, Jawab(Sub() F.btnSend.PerformClick()))
         F.Dispose()
     End Sub
 
