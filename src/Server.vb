@@ -157,6 +157,10 @@ Public Class Server
     Private Sub cboDBName_DropDown(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboDBName.DropDown
         ' Cleared first so that opening the list again does not repeat database names.
         cboDBName.Items.Clear()
-        GetDatabaseNames()
+        Try
+            GetDatabaseNames()
+        Catch ex As Exception
+            MsgBox("Koneksi Gagal" + vbNewLine + ex.Message, MsgBoxStyle.Critical)
+        End Try
     End Sub
 End Class

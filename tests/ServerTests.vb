@@ -41,6 +41,9 @@ Public Class ServerTests
         F.Show()
         F.cboDBName.DroppedDown = True
         Assert.Equal({"cynotia"}, F.cboDBName.Items.Cast(Of String)())
+        F.cboDBName.DroppedDown = False
+        F.txtPassword.Text = "salah"
+        Assert.StartsWith("Koneksi Gagal" & vbCrLf & "Login failed", Jawab(Sub() F.cboDBName.DroppedDown = True).Single())
         F.Dispose()
     End Sub
 
@@ -62,11 +65,13 @@ Public Class ServerTests
         F.Show()
         F.cmbServer.Text = "127.0.0.1,14331"
         F.cboDBName.Text = "lain"
+        F.txtConnString.SelectedText = "Data Source=127.0.0.1,14331;Password=Rahasia"
         Assert.Equal({"Pengaturan Tersimpan"}, Jawab(Sub() F.btnSave.PerformClick()))
         My.Settings.Reload()
         Assert.Equal("127.0.0.1,14331", My.Settings.Server)
         Assert.Equal("lain", My.Settings.DBName)
         Assert.Equal("SQL Server Authentication", My.Settings.Authentication)
+        Assert.Equal("Data Source=127.0.0.1,14331;Password=Rahasia", My.Settings.Conn_Online)
         F.btnClose.PerformClick()
         Assert.True(F.IsDisposed)
     End Sub
