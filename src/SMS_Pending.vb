@@ -89,6 +89,7 @@ Public Class SMS_Pending
             Else
                 txtCount.Text = 0
             End If
+            Reader.Close()
         Catch ex As Exception
             Timer.Stop()
             ' A failing count stops the refresh and opens the server form so the connection can be
@@ -158,7 +159,8 @@ Public Class SMS_Pending
     End Sub
 
     Private Sub Timer_Tick(sender As System.Object, e As System.EventArgs) Handles Timer.Tick
-        SELECT_SMS()
+        ' While the worker sends, its loop reads the table and the connection that a reload uses.
+        If Not BackgroundWorker.IsBusy Then SELECT_SMS()
 
     End Sub
 

@@ -10,8 +10,8 @@ Namespace SQL_DB
         Dim Koneksi As New SqlConnection
 
         ''' <summary>
-        ''' Opens the connection anew and returns it; a connection still open (Count_SMS leaves
-        ''' its reader open) is closed first.
+        ''' Opens the connection anew and returns it; a connection still open (SELECT_SMS and
+        ''' Count_SMS leave it open) is closed first.
         ''' </summary>
         Public Function Open() As SqlConnection
             If Koneksi.State <> ConnectionState.Closed Then

@@ -33,6 +33,21 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
+    Sub TimerTicksWhileSendingLeaveTheSendingWhole()
+        Prepare({"0812111", "Satu"}, {"0812222", "Dua"}, {"0812333", "Tiga"})
+        Dim F As New SMS_Pending
+        F.Timer.Interval = 10
+        Dim Messages As List(Of String) = Jawab(
+            Sub()
+                F.Show()
+                Tunggu(Function() F.txtCount.Text = "0" AndAlso Not F.BackgroundWorker.IsBusy)
+            End Sub)
+        Assert.Empty(Messages)
+        Assert.Equal(3, Modem("outbox").Length)
+        F.Dispose()
+    End Sub
+
+    <Fact>
     Sub RefreshShowsARowAddedAfterTheStart()
         Prepare({"0812-111", "Satu"})
         Dim F As SMS_Pending = Start()
