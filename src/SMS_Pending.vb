@@ -164,14 +164,14 @@ Public Class SMS_Pending
 
     End Sub
 
-    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles btnSetting.Click
+    Private Sub btnSetting_Click(sender As System.Object, e As System.EventArgs) Handles btnSetting.Click
         With Settings
             .Show()
             .Focus()
         End With
     End Sub
 
-    Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles btnServer.Click
+    Private Sub btnServer_Click(sender As System.Object, e As System.EventArgs) Handles btnServer.Click
         With Server
             .Show()
             .Focus()
