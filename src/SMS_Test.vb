@@ -22,12 +22,12 @@ Public Class SMS_Test
         Catch ex As InvalidOperationException
             ' A click handler closed the port before this reply was read.
         End Try
-        Call Test(indata)
+        Call AppendReceived(indata)
     End Sub
     ''' <summary>
     ''' rcvdata collects the port traffic since the last click handler opened the port.
     ''' </summary>
-    Sub Test(ByVal indata As String)
+    Sub AppendReceived(ByVal indata As String)
         rcvdata = rcvdata & indata
     End Sub
 

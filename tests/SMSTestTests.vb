@@ -10,7 +10,7 @@ Public Class SMSTestTests
         Jawab(Sub() F.btnSend.PerformClick())
         Assert.Equal({"0819999" & vbTab & "Tes kirim"}, Modem("outbox"))
         ' The port hands on that send's prompt; a send the modem refuses is still a failure.
-        F.Test(vbCrLf & "> ")
+        F.AppendReceived(vbCrLf & "> ")
         F.txtNumber.Text = "0819-999"
         Assert.Equal({"Gagal"}, Jawab(Sub() F.btnSend.PerformClick()))
         F.Dispose()
