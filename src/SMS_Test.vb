@@ -34,8 +34,6 @@ Public Class SMS_Test
     Private Sub btnSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSend.Click
         Try
             Cursor = Cursors.WaitCursor
-            Dim SMSCommand As String = "AT+CMGF=1"
-            Dim SMSSendCommand As String = "AT+CMGS="
             Dim PhoneNumber As String = txtNumber.Text
             Dim Pesan As String = txtMessage.Text
             With SP
@@ -70,21 +68,21 @@ Public Class SMS_Test
                 .Close()
             End With
             ' Success means the ">" prompt was seen, not that a delivery report arrived.
-            If rcvdata.ToString.Contains(">") Then
+            If rcvdata.Contains(">") Then
                 MsgBox("Message Sent", MsgBoxStyle.Information)
             Else
                 MsgBox("Gagal", MsgBoxStyle.Critical)
             End If
 
-            RTB.AppendText(rcvdata.ToString)
+            RTB.AppendText(rcvdata)
 
         Catch ex As Exception
             SP.Close()
             ' The branch is chosen from the message text: access denied means another program
             ' holds the port, and "does not exist" means there is no port with that name.
-            If ex.Message.ToString.Contains("denied") Then
+            If ex.Message.Contains("denied") Then
                 MsgBox("1. Silahkan Tutup Aplikasi Modem. Mis : D-Link Connection Manager" & vbCrLf & "2. Arahkan Mouse Ke Pojok Kanan Bawah, Klik Kanan 'D-Link Connection Manager'. Exit" & vbCrLf & "4. Jalankan kembali CYNOTIA", MsgBoxStyle.Critical)
-            ElseIf ex.Message.ToString.Contains("exist") Then
+            ElseIf ex.Message.Contains("exist") Then
                 MsgBox("1. Pastikan Modem Terhubung" & vbCrLf & "2. Silahkan Buka Aplikasi Modem. Mis : D-Link Connection Manager" & vbCrLf & "3. Cek COM Port di D:\BELRAVIO\Simpan Pinjam\COM Port.txt" & vbCrLf & "4. Jalankan kembali CYNOTIA", MsgBoxStyle.Critical)
             Else
                 MsgBox("GENERAL ERROR " & ex.Message, MsgBoxStyle.Critical)
@@ -124,7 +122,7 @@ Public Class SMS_Test
 
                 'Filter Incomming Datas '""+CMGF=1+CUSD: 1,"",15""
 
-                Dim str As String = rcvdata.ToString.Replace("AT", "") _
+                Dim str As String = rcvdata.Replace("AT", "") _
                                                     .Replace("OK", "") _
                                                     .Replace("+CUSD=1," & txtUSSD.Text & "15", "") _
                                                     .Replace(vbCrLf, "") _
@@ -173,7 +171,7 @@ Public Class SMS_Test
                 .Write("AT+CSQ" & vbCrLf)
                 Thread.Sleep(500)
 
-                RTB.AppendText(rcvdata.ToString)
+                RTB.AppendText(rcvdata)
 
                 Thread.Sleep(500)
 
@@ -203,9 +201,9 @@ Public Class SMS_Test
                 .Open()
                 ' Handshake, DTR and RTS are not set here, so the values from the designer or an
                 ' earlier click stay in effect.
-                .Write("" & txtCommand.Text & vbCrLf)
+                .Write(txtCommand.Text & vbCrLf)
                 Thread.Sleep(500)
-                RTB.AppendText(rcvdata.ToString)
+                RTB.AppendText(rcvdata)
 
                 .Close()
                 Cursor = Cursors.Default
