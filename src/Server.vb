@@ -41,21 +41,21 @@ Public Class Server
     End Sub
 
     Public Sub GET_Server()
-        Dim ss2 As DataTable
+        Dim dtServer As DataTable
         Try
             ' Servers are enumerated only while the list is empty, so the slow network scan runs
             ' once per dialog.
             If (cmbServer.Items.Count = 0) Then
                 MsgBox("Please Wait While We Getting Server Names. Please Click OK to Continue", MsgBoxStyle.Information)
                 System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
-                ss2 = SqlDataSourceEnumerator.Instance.GetDataSources()
-                For Each ss As Data.DataRow In ss2.Rows
+                dtServer = SqlDataSourceEnumerator.Instance.GetDataSources()
+                For Each drServer As Data.DataRow In dtServer.Rows
                     ' A default instance has an empty InstanceName; named instances are listed as
                     ' "server\instance".
-                    If (ss("InstanceName").ToString = "") Then
-                        cmbServer.Items.Add(ss("ServerName"))
+                    If (drServer("InstanceName").ToString = "") Then
+                        cmbServer.Items.Add(drServer("ServerName"))
                     Else
-                        cmbServer.Items.Add(ss("ServerName").ToString + "\" + ss("InstanceName").ToString)
+                        cmbServer.Items.Add(drServer("ServerName").ToString + "\" + drServer("InstanceName").ToString)
                     End If
                 Next
             End If
@@ -63,8 +63,8 @@ Public Class Server
             MsgBox(ex.Message)
         Finally
             Windows.Forms.Cursor.Current = Cursors.Default
-            If Not ss2 Is Nothing Then
-                ss2.Dispose()
+            If Not dtServer Is Nothing Then
+                dtServer.Dispose()
                 ' After a scan the first server found replaces the name loaded from settings.
                 If cmbServer.Items.Count > 0 Then
                     cmbServer.Text = cmbServer.Items(0)
@@ -78,7 +78,7 @@ Public Class Server
         If cmbAuthentication.Text = "SQL Server Authentication" Then
             ConnString = "Data Source=" & cmbServer.Text & ";User ID=" & txtUserID.Text & ";Password=" & txtPassword.Text & ";"
         Else
-            ConnString = "Data Source=" & cmbServer.Text & ";" & "Integrated Security=True;"
+            ConnString = "Data Source=" & cmbServer.Text & ";Integrated Security=True;"
         End If
 
         Using S As New SqlClient.SqlConnection(ConnString)
