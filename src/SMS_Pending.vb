@@ -110,8 +110,9 @@ Public Class SMS_Pending
             Try
 
                 ' Reloads the queue before sending, so the loop works on current rows rather than
-                ' the earlier load.
-                Call SELECT_SMS()
+                ' the earlier load. The grid and count are the window's, so they are updated on its
+                ' thread.
+                Invoke(New MethodInvoker(AddressOf SELECT_SMS))
                 ' Relies on the column order of the SMS table, since the query is SELECT *: first
                 ' column is the number, second the text.
                 For Each Bacasms As DataRow In dtSMS.Rows
@@ -119,7 +120,7 @@ Public Class SMS_Pending
                     Fungsi.cmdNUM = Bacasms.Item(0)
                     Fungsi.SMSText = Bacasms.Item(1)
                     Fungsi.SMS()
-                    Call DG_SMS()
+                    Invoke(New MethodInvoker(AddressOf DG_SMS))
 
                 Next
 

@@ -37,12 +37,19 @@ Public Class MainWindowTests
         Prepare({"0812111", "Satu"}, {"0812222", "Dua"}, {"0812333", "Tiga"})
         Dim F As New SMS_Pending
         F.Timer.Interval = 10
+        ' Once sending ends, a reload takes longer than the tick, and Mono's DoEvents would then
+        ' run ticks without end.
+        AddHandler F.Timer.Tick, Sub() If Not F.BackgroundWorker.IsBusy Then F.Timer.Stop()
+        ' The worker may update the window only through the window's own thread.
+        Dim OtherThread As Boolean = False
+        AddHandler F.txtCount.TextChanged, Sub() OtherThread = OtherThread OrElse F.txtCount.InvokeRequired
         Dim Messages As List(Of String) = Jawab(
             Sub()
                 F.Show()
                 Tunggu(Function() F.txtCount.Text = "0" AndAlso Not F.BackgroundWorker.IsBusy)
             End Sub)
         Assert.Empty(Messages)
+        Assert.False(OtherThread)
         Assert.Equal(3, Modem("outbox").Length)
         F.Dispose()
     End Sub
