@@ -10,11 +10,13 @@ Module Kotak
     ''' <summary>Runs Aksi, answers each message box it shows with Jawaban and returns their texts.</summary>
     Function Jawab(ByVal Aksi As Action, Optional ByVal Jawaban As DialogResult = DialogResult.OK) As List(Of String)
         Dim Teks As New List(Of String)
+        ' A box answered by an earlier test may still be listed as open for a moment.
+        Dim Sebelumnya As List(Of Form) = Application.OpenForms.Cast(Of Form).ToList()
         Dim Pemantau As New System.Windows.Forms.Timer With {.Interval = 100}
         AddHandler Pemantau.Tick,
             Sub()
                 For Each F As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If F.GetType().Name = "MessageBoxForm" AndAlso F.Visible AndAlso F.DialogResult = DialogResult.None Then
+                    If F.GetType().Name = "MessageBoxForm" AndAlso F.Visible AndAlso F.DialogResult = DialogResult.None AndAlso Not Sebelumnya.Contains(F) Then
                         Teks.Add(F.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(F))
                         F.DialogResult = Jawaban
                     End If
